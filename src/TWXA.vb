@@ -277,6 +277,12 @@ Module TWXA
 		TIMER2              = &H04
 		TIMER_ALL           = &H07
 	End Enum
+	'*--  Timer channel numbers (Ch)
+	Public Enum TWXA_TIMER_BITS_NAME
+		TIMER0              = 0
+		TIMER1              = 1
+		TIMER2              = 2
+	End Enum
 	'
 	'int TWX2219 TWXA.DLL EXPORT TWXA_TimerSetPwm( HANDLE hDev, int Ch, double *pFrequency, double *pDuty, double *pPhase );
 	Public Declare Ansi Function TWXA_TimerSetPwm Lib "TWXA.dll" (ByVal hDev As IntPtr, ByVal Ch As Integer, ByRef pFrequency As Double, Optional ByRef pDuty As Double = 0, Optional ByRef pPhase As Double = 0) As Integer
