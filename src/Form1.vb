@@ -637,6 +637,7 @@ Public Class Form1
         Else
             textFreq.Text = dbVolt.ToString("0.0")
             trackFreq.Value = CInt(dbVolt + 0.5)
+            m_Freq = trackFreq.Value
         End If
     End Sub
 
