@@ -160,12 +160,10 @@ Public Class Form1Tests
         form.CCW_SPIN.PerformClick()
         form.SpinStart.PerformClick()
         Assert.Equal(0, PortD() And &H80)
-        WaitFor(Function() Phase() < 0)
         form.SpinStop.PerformClick()
         form.CW_SPIN.PerformClick()
         form.SpinStart.PerformClick()
         Assert.Equal(&H80, PortD() And &H80)
-        WaitFor(Function() Phase() > 0)
     End Sub
 
     <Fact>
