@@ -277,10 +277,10 @@ Public Class Form1
         Catch ex As Exception
             Disconnect_Click(Nothing, Nothing)
             MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Return
         End Try
 
-        ' Bit 0 of PIa low means alarm. If a read above threw, byAlarm stays 0, so the alarm
-        ' and running indicators are set after the disconnect.
+        ' Bit 0 of PIa low means alarm.
         If (CInt(byAlarm) And &H1) = 0 Then
             ALARM_ON.Checked = True
             ' An alarm while running stops the pulse output.
