@@ -53,7 +53,7 @@ Public Class Form1
             Return
         End If
 
-        Dim wStatus As Integer = TWXA_Open(m_hDev, nDeviceNumber, CType(&HFFFF0001, TWXA_OPEN_OPT))
+        Dim wStatus As Integer = TWXA_Open(m_hDev, nDeviceNumber, TWXA_OPEN_OPT.ANY_DEVICE Or TWXA_OPEN_OPT.LIST_UPDATE)
 
         ' Both the status and the returned handle are checked. A zero handle counts as failure
         ' even when the status is 0.
@@ -112,7 +112,7 @@ Public Class Form1
 
         ' This is the same sequence as Connect_Click, except the device is opened by the
         ' address text instead of a device number.
-        Dim wStatus As Integer = TWXA_OpenByAddress(m_hDev, textAddress.Text, CType(&H40FF0000, TWXA_OPEN_OPT))
+        Dim wStatus As Integer = TWXA_OpenByAddress(m_hDev, textAddress.Text, TWXA_OPEN_OPT.IF_LAN Or TWXA_OPEN_OPT.TYPE_ANY)
         If Not wStatus = 0 Or m_hDev = IntPtr.Zero Then
             MsgBox("デバイスの接続に失敗しました", MsgBoxStyle.Critical)
             Return
@@ -214,7 +214,7 @@ Public Class Form1
             If m_flgStart Then
                 If chkEnableNum.Checked Then
                     Dim nSetPulse As UInteger
-                    Dim wStatus1 As Integer = TWXA_TimerReadNumOfPulse(m_hDev, 0, nSetPulse)
+                    Dim wStatus1 As Integer = TWXA_TimerReadNumOfPulse(m_hDev, TWXA_TIMER_BITS_NAME.TIMER0, nSetPulse)
                     If Not wStatus1 = 0 Then
                         Throw New ApplicationException(GetErrMsg(wStatus1))
                     End If
@@ -530,7 +530,7 @@ Public Class Form1
     Private Sub UpdateControlEnable(Optional ByVal startFlg As Boolean = False)
         ' startFlg is True only when called from SpinStart_Click. It locks the drive settings
         ' while output runs.
-        If Not m_hDev = 0 Then
+        If Not m_hDev = IntPtr.Zero Then
             Connect.Enabled = False
             AddressConnect.Enabled = False
             Disconnect.Enabled = True
