@@ -264,7 +264,7 @@ Public Class Form1
                 ' The upper 16 bits come from m_lnPhase and the lower 16 from the new reading.
                 ' For example, m_lnPhase 65536 and reading 5 give 65541; m_lnPhase -65536 and
                 ' reading 65533 give -3.
-                lnWork = CType(m_lnPhase And &HFFFF0000 Or (CType(wNewPhase, Long) And &HFFFF), Integer)
+                lnWork = m_lnPhase And &HFFFF0000 Or (wNewPhase And &HFFFF)
                 textPhase.Text = lnWork.ToString
                 m_wnTemp = wNewPhase
             End If
@@ -281,7 +281,7 @@ Public Class Form1
         End Try
 
         ' Bit 0 of PIa low means alarm.
-        If (CInt(byAlarm) And &H1) = 0 Then
+        If (byAlarm And &H1) = 0 Then
             ALARM_ON.Checked = True
             ' An alarm while running stops the pulse output.
             If m_flgStart Then
@@ -292,7 +292,7 @@ Public Class Form1
         End If
 
         ' Bit 1 of PIa low means the motor is running.
-        If (CInt(byAlarm) And &H2) = 0 Then
+        If (byAlarm And &H2) = 0 Then
             MOTOR_ON.Checked = True
         Else
             MOTOR_OFF.Checked = True
@@ -632,7 +632,7 @@ Public Class Form1
         Dim wStatus As Integer = TWXA_TimerSetPwm(m_hDev, TWXA_TIMER_BITS_NAME.TIMER0, dbVolt, dbDuty, dbRange)
         If Not wStatus = 0 Then
             Disconnect_Click(Nothing, Nothing)
-            MsgBox(String.Format("エラーが発生しました:TW_STATUS={0:X8}", CType(wStatus, Integer)), MsgBoxStyle.Critical)
+            MsgBox(GetErrMsg(wStatus), MsgBoxStyle.Critical)
             Return
         Else
             textFreq.Text = dbVolt.ToString("0.0")
@@ -694,7 +694,7 @@ Public Class Form1
         End Try
 
         textFreq.Text = m_Freq.ToString("0.0")
-        trackFreq.Value = CInt(m_Freq)
+        trackFreq.Value = m_Freq
 
     End Sub
 
