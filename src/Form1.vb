@@ -17,7 +17,7 @@ Public Class Form1
     ''' ever changes by 65536 at a time, so its low 16 bits stay zero and it carries the wrap
     ''' count.
     ''' </summary>
-    Private m_wnTemp As UInt16
+    Private m_wnLastCnt As UInt16
     ' 制御パルス数、制御周波数
     Private m_Freq As Integer
     ''' <summary>
@@ -32,7 +32,7 @@ Public Class Form1
         m_hDev = IntPtr.Zero
         m_flgStart = False
         m_lnPhase = 0
-        m_wnTemp = 0
+        m_wnLastCnt = 0
         m_Freq = 10000
         m_Num = 1
     End Sub
@@ -87,7 +87,7 @@ Public Class Form1
             ' first tick does not read a jump as a wrap.
             textPhase.Text = "0"
             m_lnPhase = 0
-            m_wnTemp = 0
+            m_wnLastCnt = 0
 
             wStatus = TWXA_TimerStart(m_hDev, TWXA_TIMER_BITS.TIMER2)
             If Not wStatus = 0 Then
@@ -138,7 +138,7 @@ Public Class Form1
 
             textPhase.Text = "0"
             m_lnPhase = 0
-            m_wnTemp = 0
+            m_wnLastCnt = 0
 
             wStatus = TWXA_TimerStart(m_hDev, TWXA_TIMER_BITS.TIMER2)
             If Not wStatus = 0 Then
@@ -162,13 +162,13 @@ Public Class Form1
         Try
             ' Channels 0 to 2 get zero duty before all timers stop, so no PWM output is left
             ' running.
-            Dim dbVolt As Double = m_Freq
+            Dim dbFreq As Double = m_Freq
 
             Dim chNo As Integer
             For chNo = 0 To 2
                 Dim dbDuty As Double = 0.0
-                Dim dbRange As Double = 0.0
-                wStatus = TWXA_TimerSetPwm(m_hDev, chNo, dbVolt, dbDuty, dbRange)
+                Dim dbPhase As Double = 0.0
+                wStatus = TWXA_TimerSetPwm(m_hDev, chNo, dbFreq, dbDuty, dbPhase)
                 If Not wStatus = 0 Then
                     Throw New ApplicationException(GetErrMsg(wStatus))
                 End If
@@ -248,16 +248,16 @@ Public Class Form1
                 Throw New ApplicationException(GetErrMsg(wStatus2))
             End If
 
-            If Not m_wnTemp = wNewPhase Then
+            If Not m_wnLastCnt = wNewPhase Then
                 ' The counter is 16 bits, so a drop of more than half its range between two
                 ' reads is taken as a forward wrap. For example, old 65530 and new 5 differ by
                 ' 65525, which is over 32768, so 65536 is added.
-                If m_wnTemp > wNewPhase And (CInt(m_wnTemp) - CInt(wNewPhase)) > &H8000 Then
+                If m_wnLastCnt > wNewPhase And (CInt(m_wnLastCnt) - CInt(wNewPhase)) > &H8000 Then
                     m_lnPhase += 65536
                 End If
                 ' A rise of more than half the range is taken as a backward wrap. For example,
                 ' old 3 and new 65533 cause 65536 to be subtracted.
-                If m_wnTemp < wNewPhase And (CInt(wNewPhase) - CInt(m_wnTemp)) > &H8000 Then
+                If m_wnLastCnt < wNewPhase And (CInt(wNewPhase) - CInt(m_wnLastCnt)) > &H8000 Then
                     m_lnPhase -= 65536
                 End If
                 Dim lnWork As Integer
@@ -266,7 +266,7 @@ Public Class Form1
                 ' reading 65533 give -3.
                 lnWork = m_lnPhase And &HFFFF0000 Or (wNewPhase And &HFFFF)
                 textPhase.Text = lnWork.ToString
-                m_wnTemp = wNewPhase
+                m_wnLastCnt = wNewPhase
             End If
 
             Dim wStatus3 As Integer = TWXA_PortRead(m_hDev, TWXA_RPORT.PIa, byAlarm)
@@ -486,7 +486,7 @@ Public Class Form1
             MsgBox(GetErrMsg(wStatus), MsgBoxStyle.Critical)
         End If
         m_lnPhase = 0
-        m_wnTemp = 0
+        m_wnLastCnt = 0
         textPhase.Text = "0"
     End Sub
 
@@ -625,18 +625,18 @@ Public Class Form1
     '指定された制御周波数でPWMの再設定する
     Private Sub UpdatePwmParam()
         ' trackFreq limits this value to 50–100000.
-        Dim dbVolt As Double = trackFreq.Value
+        Dim dbFreq As Double = trackFreq.Value
         Dim dbDuty As Double = 0.5
-        Dim dbRange As Double = 0.0
+        Dim dbPhase As Double = 0.0
 
-        Dim wStatus As Integer = TWXA_TimerSetPwm(m_hDev, TWXA_TIMER_BITS_NAME.TIMER0, dbVolt, dbDuty, dbRange)
+        Dim wStatus As Integer = TWXA_TimerSetPwm(m_hDev, TWXA_TIMER_BITS_NAME.TIMER0, dbFreq, dbDuty, dbPhase)
         If Not wStatus = 0 Then
             Disconnect_Click(Nothing, Nothing)
             MsgBox(GetErrMsg(wStatus), MsgBoxStyle.Critical)
             Return
         Else
-            textFreq.Text = dbVolt.ToString("0.0")
-            trackFreq.Value = CInt(dbVolt + 0.5)
+            textFreq.Text = dbFreq.ToString("0.0")
+            trackFreq.Value = CInt(dbFreq + 0.5)
             m_Freq = trackFreq.Value
         End If
     End Sub
@@ -678,11 +678,11 @@ Public Class Form1
 
         ' PWM is reapplied even when the input was rejected, using the last accepted m_Freq.
         Try
-            Dim dbVolt As Double = m_Freq
+            Dim dbFreq As Double = m_Freq
             Dim dbDuty As Double = 0.5
-            Dim dbRange As Double = 0.5
+            Dim dbPhase As Double = 0.5
 
-            Dim wStatus As Integer = TWXA_TimerSetPwm(m_hDev, TWXA_TIMER_BITS_NAME.TIMER0, dbVolt, dbDuty, dbRange)
+            Dim wStatus As Integer = TWXA_TimerSetPwm(m_hDev, TWXA_TIMER_BITS_NAME.TIMER0, dbFreq, dbDuty, dbPhase)
             If Not wStatus = 0 Then
                 Throw New ApplicationException(GetErrMsg(wStatus))
             End If
